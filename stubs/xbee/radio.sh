@@ -18,9 +18,5 @@ done
 # Both ends stay open here, so that socat goes on when the program closes the port.
 sleep infinity 3<>"$XBEE_PORT" 4<>"$XBEE_RADIO" &
 holder=$!
+trap 'kill $holder $radio; wait $radio; rm -rf "$dir" "$XBEE_PORT"' EXIT
 LD_PRELOAD="$here/modemlines.so${LD_PRELOAD:+:$LD_PRELOAD}" "$@"
-status=$?
-kill $holder $radio
-wait $radio
-rm -rf "$dir" "$XBEE_PORT"
-exit $status
