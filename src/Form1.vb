@@ -2,7 +2,7 @@ Public Class Form1
 
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         ' Each event adds one line and leaves the received bytes unread.
-        txtLog.Text += ("Got Data" & vbNewLine)
+        BeginInvoke(Sub() txtLog.Text += ("Got Data" & vbNewLine))
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer1.Tick
@@ -33,8 +33,11 @@ Public Class Form1
         Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HAA, &HFF, &HFF, &HFF, &HFF, &H61}
 
         ' The count 23 matches the array length and must change with it.
-        SerialPort1.Write(a, 0, 23)
-        SerialPort1.Close()
+        Try
+            SerialPort1.Write(a, 0, 23)
+        Finally
+            SerialPort1.Close()
+        End Try
 
     End Sub
 
@@ -48,8 +51,11 @@ Public Class Form1
 
         Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HCC, &HFF, &HFF, &HFF, &HFF, &H3F}
 
-        SerialPort1.Write(a, 0, 23)
-        SerialPort1.Close()
+        Try
+            SerialPort1.Write(a, 0, 23)
+        Finally
+            SerialPort1.Close()
+        End Try
     End Sub
 
     Private Sub btnBackward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackward.Click
@@ -62,8 +68,11 @@ Public Class Form1
 
         Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HBB, &HFF, &HFF, &HFF, &HFF, &H50}
 
-        SerialPort1.Write(a, 0, 23)
-        SerialPort1.Close()
+        Try
+            SerialPort1.Write(a, 0, 23)
+        Finally
+            SerialPort1.Close()
+        End Try
 
     End Sub
 
@@ -78,8 +87,11 @@ Public Class Form1
 
         Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HEE, &HFF, &HFF, &HFF, &HFF, &H1D}
 
-        SerialPort1.Write(a, 0, 23)
-        SerialPort1.Close()
+        Try
+            SerialPort1.Write(a, 0, 23)
+        Finally
+            SerialPort1.Close()
+        End Try
     End Sub
 
     Private Sub btnLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeft.Click
@@ -93,8 +105,11 @@ Public Class Form1
         Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HDD, &HFF, &HFF, &HFF, &HFF, &H2E}
 
 
-        SerialPort1.Write(a, 0, 23)
-        SerialPort1.Close()
+        Try
+            SerialPort1.Write(a, 0, 23)
+        Finally
+            SerialPort1.Close()
+        End Try
     End Sub
 
     Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load

@@ -21,9 +21,18 @@ Public Class Form1Tests
         Using form As Form1 = ShowForm()
             Dim raise As MethodInfo = GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(SerialDataReceivedEventArgs)}, Nothing)
             Dim args As Object = Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {SerialData.Chars}, Nothing)
-            raise.Invoke(form.SerialPort1, {args})
-            raise.Invoke(form.SerialPort1, {args})
+            Dim formThread As Integer = Environment.CurrentManagedThreadId, changedOn As New List(Of Integer)
+            AddHandler form.txtLog.TextChanged, Sub() changedOn.Add(Environment.CurrentManagedThreadId)
+            'The port raises the event on a worker thread; the log changes on the form's own.
+            Dim port As New Threading.Thread(Sub()
+                                                 raise.Invoke(form.SerialPort1, {args})
+                                                 raise.Invoke(form.SerialPort1, {args})
+                                             End Sub)
+            port.Start()
+            port.Join()
+            Application.DoEvents()
             Assert.Equal("Program Started" & vbNewLine & "Got Data" & vbNewLine & "Got Data" & vbNewLine, form.txtLog.Text)
+            Assert.Equal({formThread, formThread}, changedOn)
         End Using
     End Sub
 
