@@ -32,9 +32,8 @@ Public Class Form1
         ' the last byte differ per button.
         Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HAA, &HFF, &HFF, &HFF, &HFF, &H61}
 
-        ' The count 23 matches the array length and must change with it.
         Try
-            SerialPort1.Write(a, 0, 23)
+            SerialPort1.Write(a, 0, a.Length)
         Finally
             SerialPort1.Close()
         End Try
@@ -52,7 +51,7 @@ Public Class Form1
         Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HCC, &HFF, &HFF, &HFF, &HFF, &H3F}
 
         Try
-            SerialPort1.Write(a, 0, 23)
+            SerialPort1.Write(a, 0, a.Length)
         Finally
             SerialPort1.Close()
         End Try
@@ -69,7 +68,7 @@ Public Class Form1
         Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HBB, &HFF, &HFF, &HFF, &HFF, &H50}
 
         Try
-            SerialPort1.Write(a, 0, 23)
+            SerialPort1.Write(a, 0, a.Length)
         Finally
             SerialPort1.Close()
         End Try
@@ -88,7 +87,7 @@ Public Class Form1
         Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HEE, &HFF, &HFF, &HFF, &HFF, &H1D}
 
         Try
-            SerialPort1.Write(a, 0, 23)
+            SerialPort1.Write(a, 0, a.Length)
         Finally
             SerialPort1.Close()
         End Try
@@ -106,7 +105,7 @@ Public Class Form1
 
 
         Try
-            SerialPort1.Write(a, 0, 23)
+            SerialPort1.Write(a, 0, a.Length)
         Finally
             SerialPort1.Close()
         End Try
