@@ -30,10 +30,10 @@ Public Class Form1
 
         ' All five packets share their first 17 bytes and the four 0xFF bytes. Only index 17 and
         ' the last byte differ per button.
-        Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HAA, &HFF, &HFF, &HFF, &HFF, &H61}
+        Dim packet As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HAA, &HFF, &HFF, &HFF, &HFF, &H61}
 
         Try
-            SerialPort1.Write(a, 0, a.Length)
+            SerialPort1.Write(packet, 0, packet.Length)
         Finally
             SerialPort1.Close()
         End Try
@@ -48,10 +48,10 @@ Public Class Form1
         SerialPort1.Open()
         ' 0x7e 0x00 0x13 0x10 0x01 0x00 0x13 0xa2 0x00 0x40 0x0a 0x3e 0xb6 0xb4 0x3f 0x01 0x00 0xcc 0xff 0xff 0xff 0xff 0x3f
 
-        Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HCC, &HFF, &HFF, &HFF, &HFF, &H3F}
+        Dim packet As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HCC, &HFF, &HFF, &HFF, &HFF, &H3F}
 
         Try
-            SerialPort1.Write(a, 0, a.Length)
+            SerialPort1.Write(packet, 0, packet.Length)
         Finally
             SerialPort1.Close()
         End Try
@@ -65,10 +65,10 @@ Public Class Form1
         SerialPort1.Open()
         ' 0x7e 0x00 0x13 0x10 0x01 0x00 0x13 0xa2 0x00 0x40 0x0a 0x3e 0xb6 0xb4 0x3f 0x01 0x00 0xbb 0xff 0xff 0xff 0xff 0x50
 
-        Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HBB, &HFF, &HFF, &HFF, &HFF, &H50}
+        Dim packet As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HBB, &HFF, &HFF, &HFF, &HFF, &H50}
 
         Try
-            SerialPort1.Write(a, 0, a.Length)
+            SerialPort1.Write(packet, 0, packet.Length)
         Finally
             SerialPort1.Close()
         End Try
@@ -84,10 +84,10 @@ Public Class Form1
         SerialPort1.Open()
         ' 0x7e 0x00 0x13 0x10 0x01 0x00 0x13 0xa2 0x00 0x40 0x0a 0x3e 0xb6 0xb4 0x3f 0x01 0x00 0xee 0xff 0xff 0xff 0xff 0x1d
 
-        Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HEE, &HFF, &HFF, &HFF, &HFF, &H1D}
+        Dim packet As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HEE, &HFF, &HFF, &HFF, &HFF, &H1D}
 
         Try
-            SerialPort1.Write(a, 0, a.Length)
+            SerialPort1.Write(packet, 0, packet.Length)
         Finally
             SerialPort1.Close()
         End Try
@@ -101,11 +101,11 @@ Public Class Form1
         SerialPort1.Open()
         ' 0x7e 0x00 0x13 0x10 0x01 0x00 0x13 0xa2 0x00 0x40 0x0a 0x3e 0xb6 0xb4 0x3f 0x01 0x00 0xdd 0xff 0xff 0xff 0xff 0x2e
 
-        Dim a As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HDD, &HFF, &HFF, &HFF, &HFF, &H2E}
+        Dim packet As Byte() = {&H7E, &H0, &H13, &H10, &H1, &H0, &H13, &HA2, &H0, &H40, &HA, &H3E, &HB6, &HB4, &H3F, &H1, &H0, &HDD, &HFF, &HFF, &HFF, &HFF, &H2E}
 
 
         Try
-            SerialPort1.Write(a, 0, a.Length)
+            SerialPort1.Write(packet, 0, packet.Length)
         Finally
             SerialPort1.Close()
         End Try
